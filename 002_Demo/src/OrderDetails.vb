@@ -122,8 +122,9 @@ Public Class OrderDetails
 	End Sub
 
 	Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-		'For this simple example, just hide the child form
-		Me.Hide()
+		'For this simple example, just hide the child form: closing a dialog hides it and ends its
+		'modal loop, which Hide alone does not under Mono
+		Me.Close()
 	End Sub
 
 	''' <summary>

@@ -219,17 +219,17 @@ Partial Public Class WSTKMain
 
     ''' <summary>
     ''' Disabling the group on disconnect clears its inputs and results, so nothing from the last
-    ''' session remains.
+    ''' session remains. A dialog that disables the whole form, as Mono does, clears nothing.
     ''' </summary>
     Private Sub grpCustByNum_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grpCustByNum.EnabledChanged
-        If grpCustByNum.Enabled = False Then
+        If grpCustByNum.Enabled = False AndAlso Me.Enabled Then
             lblCustName.Text = ""
             txtCustNum.Text = ""
         End If
     End Sub
 
     Private Sub grpCustByName_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grpCustByName.EnabledChanged
-        If grpCustByName.Enabled = False Then
+        If grpCustByName.Enabled = False AndAlso Me.Enabled Then
             txtCustName.Text = ""
             lblCustNum.Text = ""
         End If
