@@ -13,6 +13,10 @@ Public Class Form1
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Mono's DataGrid ends its edit through its data source when it loses focus, so both grids
+        ' start bound to their empty data sets.
+        myGrid.DataSource = myDataSetIn
+        myGrid2.DataSource = myDataSetOut
 
     End Sub
 
