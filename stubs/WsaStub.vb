@@ -97,6 +97,9 @@ Public Class WsaStub
                 Case Else
                     Throw New InvalidOperationException("Unknown operation " & op)
             End Select
+        ElseIf op = "DynTT" Then
+            out.Add(Value(ns + "result", Nothing))
+            out.Add(New XElement(ns + "tthOUT", DynTT(request.Element(ns + "tthIN").Elements().First())))
         ElseIf op = "Connect_OrderInfo" Then
             Dim id As String = Guid.NewGuid().ToString()
             connections.Add(id)
@@ -132,6 +135,30 @@ Public Class WsaStub
             End Select
         End If
         Return New XElement(ns + (op & "Response"), out)
+    End Function
+
+    ' DynTT: reads the CustRow rows from the data set sent (its wrapper holds the schema, then the
+    ' data) and answers a data set in the same shape whose table Item holds the items on those
+    ' customers' orders, with the quantity ordered in all.
+    Private Function DynTT(ByVal dataSet As XElement) As XElement
+        Dim input As New DataSet()
+        input.ReadXmlSchema(dataSet.Elements().First().CreateReader())
+        input.ReadXml(dataSet.Elements().ElementAt(1).CreateReader())
+        Dim output As New DataSet()
+        Dim items As DataTable = output.Tables.Add("Item")
+        items.Columns.Add("ItemNum", GetType(Integer))
+        items.Columns.Add("ItemName", GetType(String))
+        items.Columns.Add("Price", GetType(Decimal))
+        items.Columns.Add("Qty", GetType(Integer))
+        If input.Tables.Contains("CustRow") Then
+            Dim customers As List(Of String) = input.Tables("CustRow").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CustNum"))).ToList()
+            Dim lines As List(Of XElement) = data.<Order>.Where(Function(o) customers.Contains(o.@Cust)).Elements("Line").ToList()
+            For Each item As XElement In data.<Item>
+                Dim qty As Integer = lines.Where(Function(l) l.@Item = item.@Num).Sum(Function(l) CInt(l.@Qty))
+                If qty > 0 Then items.Rows.Add(CInt(item.@Num), item.@Name, XmlConvert.ToDecimal(item.@Price), qty)
+            Next
+        End If
+        Return New XElement(dataSet.Name, XElement.Parse(output.GetXmlSchema()), XElement.Parse(output.GetXml()))
     End Function
 
     ' The UUID of the session header named, which must be one that the server holds.
