@@ -78,17 +78,19 @@ Public Class WsaStub
         Dim ns As XNamespace = request.Name.Namespace
         Dim op As String = request.Name.LocalName
         Dim arg As Func(Of String, String) = Function(name) request.Element(ns + name).Value
+        Dim customerNumbered As Func(Of String, XElement) = Function(num) data.<Customer>.FirstOrDefault(Function(c) c.@Num = num)
         Dim out As New List(Of XElement)
         If ns = CustomerOrderNs Then
             Dim id As String = Session(headers, CustomerOrderNs + "CustomerOrderID", customerOrders.Keys)
             Dim orders As IEnumerable(Of XElement) = data.<Order>.Where(Function(o) o.@Cust = customerOrders(id).@Num)
+            Dim above As Func(Of IEnumerable(Of Decimal)) = Function() orders.Select(AddressOf Total).Where(Function(t) t > XmlConvert.ToDecimal(arg("Threshold")))
             Select Case op
                 Case "Release_CustomerOrder"
                     customerOrders.Remove(id)
                 Case "GetTotalOrdersByDollar"
-                    out.Add(Value(ns + "result", orders.Select(AddressOf Total).Where(Function(t) t > XmlConvert.ToDecimal(arg("Threshold"))).Sum()))
+                    out.Add(Value(ns + "result", above().Sum()))
                 Case "GetTotalOrdersByNumber"
-                    out.Add(Value(ns + "result", orders.Count(Function(o) Total(o) > XmlConvert.ToDecimal(arg("Threshold")))))
+                    out.Add(Value(ns + "result", above().Count()))
                 Case "GetOrderDetails"
                     out.Add(Value(ns + "result", Nothing))
                     out.Add(New XElement(ns + "OrderDetails", orders.Select(Function(o) New XElement(ns + "OrderDetailsRow", _
@@ -110,7 +112,7 @@ Public Class WsaStub
                 Case "Release_OrderInfo"
                     connections.Remove(id)
                 Case "FindCustomerByNum"
-                    Dim customer As XElement = data.<Customer>.FirstOrDefault(Function(c) c.@Num = arg("CustomerNumber"))
+                    Dim customer As XElement = customerNumbered(arg("CustomerNumber"))
                     out.Add(Value(ns + "result", Nothing))
                     out.Add(Value(ns + "CustomerName", customer?.@Name))
                 Case "FindCustomerByName"
@@ -124,7 +126,7 @@ Public Class WsaStub
                     out.Add(Value(ns + "result", Nothing))
                     out.Add(Value(ns + "CustomerNumber", num))
                 Case "CreatePO_CustomerOrder"
-                    Dim customer As XElement = data.<Customer>.FirstOrDefault(Function(c) c.@Num = arg("custNum"))
+                    Dim customer As XElement = customerNumbered(arg("custNum"))
                     If customer Is Nothing Then Throw New InvalidOperationException("No customer with number " & arg("custNum"))
                     Dim orderId As String = Guid.NewGuid().ToString()
                     customerOrders.Add(orderId, customer)
