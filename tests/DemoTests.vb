@@ -128,17 +128,20 @@ Public Class DemoTests
             FindByNum(form, "2")
             Dim details As Demo.OrderDetails = Nothing
             Dim shown As Boolean
+            Dim grid As DataGrid = Nothing
+            Dim name As String = Nothing
             ' The dialog's own message loop runs this once it is open; it closes the dialog.
             form.BeginInvoke(New MethodInvoker(Sub()
                                                    details = Application.OpenForms.OfType(Of Demo.OrderDetails)().First()
                                                    shown = details.Visible
+                                                   grid = Find(Of DataGrid)(details, "grdDetails")
+                                                   name = Find(Of Label)(details, "lblCustName").Text
                                                    Click(details, "btnClose")
                                                End Sub))
             Click(form, "btnDetails")
             Assert.True(shown)
             Assert.False(details.Visible)
-            Dim grid As DataGrid = Find(Of DataGrid)(details, "grdDetails")
-            Assert.Equal("Summit Sports", Find(Of Label)(details, "lblCustName").Text)
+            Assert.Equal("Summit Sports", name)
             Assert.Equal(3, CType(grid.DataSource, Array).Length)
             Assert.Equal({"Order Number", "Sales Rep", "Order Date", "Ship Date", "Total $$$", "Status"}, _
                 grid.TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(c) c.HeaderText))
@@ -190,6 +193,8 @@ Public Class DemoTests
             For Each reader As Object In New Object() {form, details, dynTT}
                 Dim requestID As String = Nothing
                 Assert.Equal("The server holds no OrderInfoID session no-such-session", Invoke(reader, "parseSoapException", fault.Detail, requestID))
+                ' A fault without a detail element reaches the forms with Detail Nothing.
+                Assert.Equal("Unknown", Invoke(reader, "parseSoapException", New SoapException("Server Error", SoapException.ServerFaultCode).Detail, requestID))
             Next
         End Using
     End Sub

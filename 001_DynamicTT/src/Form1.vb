@@ -163,13 +163,13 @@ Public Class Form1
                 If n.LocalName = "FaultDetail" Then
                     Dim reqIdEl As XmlElement = CType(n("requestID"), XmlElement)
                     If Not reqIdEl Is Nothing Then
-                        reqId = reqIdEl.FirstChild.Value
+                        reqId = reqIdEl.InnerText
                     End If
 
                     errEl = CType(n("errorMessage"), XmlElement)
 
                     If Not errEl Is Nothing Then
-                        errorMessage = errEl.FirstChild.Value
+                        errorMessage = errEl.InnerText
                     End If
                     Exit For
                 End If

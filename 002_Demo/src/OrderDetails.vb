@@ -179,14 +179,18 @@ Public Class OrderDetails
 
 
     ''' <summary>
-    ''' Returns the errorMessage text of the first FaultDetail child, or "Unknown" when either
-    ''' element is absent. reqId is always assigned, "Unknown" by default.
+    ''' Returns the errorMessage text of the first FaultDetail child, or "Unknown" when the detail
+    ''' or either element is absent. reqId is always assigned, "Unknown" by default.
     ''' </summary>
     Private Function parseSoapException(ByVal node As XmlNode, ByRef reqId As String) As String
         Dim errMsg As String = "Unknown"
         Dim e As XmlNode
         Dim child As XmlElement
         reqId = "Unknown"            '//init 
+        ' A fault without a detail element gives no node.
+        If node Is Nothing Then
+            Return errMsg
+        End If
         ' //Use ChildNodes.GetEnumerator 
         For Each e In node.ChildNodes
             ' Skips non-element nodes such as whitespace or comments. LocalName ignores any
@@ -198,11 +202,11 @@ Public Class OrderDetails
                     '//Now extract the requestID and ErrorMesssage
                     child = CType(e("requestID"), XmlElement)
                     If Not child Is Nothing Then
-                        reqId = child.FirstChild.Value
+                        reqId = child.InnerText
                     End If
                     child = CType(e("errorMessage"), XmlElement)
                     If Not child Is Nothing Then
-                        errMsg = child.FirstChild.Value
+                        errMsg = child.InnerText
                     End If
 
                     '//All done

@@ -124,7 +124,7 @@ Partial Public Class WSTKMain
     End Sub
 
     Private Sub txtURL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtURL.KeyPress
-        If (e.KeyChar = ChrW(13)) Then 'enter
+        If (e.KeyChar = ChrW(13)) AndAlso btnConnect.Enabled Then 'enter, unless already connected
             Try
                 ' Focus moves first so txtURL's Leave handler copies the typed address into both
                 ' proxies before the connect call runs.
@@ -143,7 +143,11 @@ Partial Public Class WSTKMain
             Try
                 ' release CustomerOrder SMO if specified
                 If custOrder.CustomerOrderIDValue IsNot Nothing Then
-                    custOrder.Release_CustomerOrder()
+                    Try
+                        custOrder.Release_CustomerOrder()
+                    Catch ex As Exception
+                        handleWebServiceException(ex)
+                    End Try
                 End If
                 webService.Release_OrderInfo()
             Catch ex As Exception
@@ -214,6 +218,7 @@ Partial Public Class WSTKMain
         ' Data is passed before ShowDialog because ShowDialog blocks until the window closes.
         detailsForm.ShowDetails(lblCustName.Text, custOrder)
         detailsForm.ShowDialog(Me)
+        detailsForm.Dispose()
         detailsForm = Nothing
     End Sub
 
@@ -253,21 +258,25 @@ Partial Public Class WSTKMain
     End Sub
 
     ''' <summary>
-    ''' Only the first FaultDetail element is read. Missing parts stay "Unknown".
+    ''' Only the first FaultDetail element is read. Missing parts, or a missing detail, stay "Unknown".
     ''' </summary>
     Private Function parseSoapException(ByVal node As XmlNode, ByRef reqId As String) As String
         Dim errMsg As String = "Unknown"
         reqId = "Unknown"
 
+        If node Is Nothing Then
+            Return errMsg
+        End If
+
         For Each child As XmlNode In node.ChildNodes
             If child.NodeType = XmlNodeType.Element AndAlso child.LocalName = "FaultDetail" Then
                 Dim ridNode As XmlElement = child.Item("requestID")
                 If ridNode IsNot Nothing Then
-                    reqId = ridNode.FirstChild.Value()
+                    reqId = ridNode.InnerText
                 End If
                 Dim errNode As XmlElement = child.Item("errorMessage")
                 If errNode IsNot Nothing Then
-                    errMsg = errNode.FirstChild.Value()
+                    errMsg = errNode.InnerText
                 End If
                 Exit For
             End If
