@@ -124,7 +124,7 @@ Partial Public Class WSTKMain
     End Sub
 
     Private Sub txtURL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtURL.KeyPress
-        If (e.KeyChar = ChrW(13)) AndAlso btnConnect.Enabled Then 'enter, unless already connected
+        If (e.KeyChar = ControlChars.Cr) AndAlso btnConnect.Enabled Then 'enter, unless already connected
             Try
                 ' Focus moves first so txtURL's Leave handler copies the typed address into both
                 ' proxies before the connect call runs.
