@@ -71,7 +71,7 @@ Public Class Form1
             ' The empty xmlns keeps the wrapper element out of any default namespace.
             el.SetAttribute("xmlns", "")
             Dim xNode As XmlNode
-            Dim xNode1 As xml.XmlNode
+            Dim xNode1 As Xml.XmlNode
             ' ImportNode makes deep copies owned by xmlDoc. Appending nodes from doc or doc2
             ' directly would throw, because they belong to another document.
             xNode = xmlDoc.ImportNode(doc2.DocumentElement, True)
@@ -95,8 +95,7 @@ Public Class Form1
             ' fewer than two elements arrive, the missing node stays Nothing.
             For i = 0 To myOutXml.ChildNodes.Count - 1
                 Dim DocNod As Xml.XmlNode = myOutXml.ChildNodes.Item(i)
-                Dim nType As Xml.XmlNodeType = DocNod.NodeType
-                Select Case nType
+                Select Case DocNod.NodeType
                     Case Xml.XmlNodeType.Element
                         If schemaNode Is Nothing Then
                             schemaNode = DocNod
@@ -161,12 +160,12 @@ Public Class Form1
         For Each n In node.ChildNodes
             If n.NodeType = XmlNodeType.Element Then
                 If n.LocalName = "FaultDetail" Then
-                    Dim reqIdEl As XmlElement = CType(n("requestID"), XmlElement)
+                    Dim reqIdEl As XmlElement = n("requestID")
                     If Not reqIdEl Is Nothing Then
                         reqId = reqIdEl.InnerText
                     End If
 
-                    errEl = CType(n("errorMessage"), XmlElement)
+                    errEl = n("errorMessage")
 
                     If Not errEl Is Nothing Then
                         errorMessage = errEl.InnerText
