@@ -60,8 +60,7 @@ Friend Class Details
         m_OrderDate = detail.OrderDate
         ' When the row has no ship date, m_ShipDate keeps the default Date value, 1/1/0001
         ' 12:00:00 AM.
-        Dim shpDate As Nullable(Of Date) = detail.ShipDate
-        If (shpDate.HasValue) Then
+        If detail.ShipDate.HasValue Then
             m_ShipDate = detail.ShipDate
         End If
         ' Formatted with the current culture, so 1234.5 shows as "$1,234.50" under en-US, and the
