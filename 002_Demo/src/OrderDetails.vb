@@ -32,26 +32,26 @@ Public Class OrderDetails
 #Region "Non Event Handlers"
 	Public Sub ShowDetails(ByVal custName As String, ByVal proxy As OrderService.CustomerOrderObj)
 		Dim detData() As OrderDetailsRow = New OrderDetailsRow(-1) {}
-		Dim numRows As Integer
+		Dim lastRow As Integer
 		Dim rowcntr As Integer
 		Try
 			lblCustName.Text = custName
-			' numRows below is the last index. For example, 3 returned rows give 2 and a loop over
-			' 0 to 2, while none gives -1, an empty array and no iterations.
+			' 3 returned rows give a lastRow of 2 and a loop over 0 to 2, while none gives -1, an
+			' empty array and no iterations.
 			proxy.GetOrderDetails(detData)
 
 			'determine how many details were retrieved
-			numRows = detData.GetLength(0) - 1
+			lastRow = detData.GetLength(0) - 1
 
 			'Create an array of detail objects with the number of elements
 			'equal to the number of returned details.
 
-			ReDim m_Details(numRows)
+			ReDim m_Details(lastRow)
 
 			'loop through details returned and populate each element of the array
 			'with a detail object
 
-			For rowcntr = 0 To numRows
+			For rowcntr = 0 To lastRow
 				m_Details(rowcntr) = New Details(detData(rowcntr))
 			Next
 
@@ -200,11 +200,11 @@ Public Class OrderDetails
 
                     '//Ok found the FaultDetails element
                     '//Now extract the requestID and ErrorMesssage
-                    child = CType(e("requestID"), XmlElement)
+                    child = e("requestID")
                     If Not child Is Nothing Then
                         reqId = child.InnerText
                     End If
-                    child = CType(e("errorMessage"), XmlElement)
+                    child = e("errorMessage")
                     If Not child Is Nothing Then
                         errMsg = child.InnerText
                     End If
